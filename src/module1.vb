@@ -23,7 +23,7 @@ Module Module1
         laenge = Len(Command())
         eingabe = Command()
 
-        XkausrechH.Output("" & Chr$(&H1B) & "I") 'Löschen des Displays
+        XkausrechH.Output("" & Chr(&H1B) & "I") 'Löschen des Displays
 
         ' Drops the port digit and the space after it, e.g. "1 12,50" gives "12,50 EURO".
         betrag = Right$(eingabe, laenge - 2) & " EURO"
@@ -33,7 +33,7 @@ Module Module1
             XkausrechH.Output(" ")
         Next
         XkausrechH.Output("Vielen Dank!") 'Schreiben Vielen Dank!
-        XkausrechH.Output("" & Chr$(&H16) & "") 'Ausgabe der Zeichen Chr$(22)
+        XkausrechH.Output("" & Chr(&H16) & "") 'Ausgabe der Zeichen Chr$(22)
 
         XkausrechH.PortOpen = False
 
