@@ -11,7 +11,7 @@ Module Module1
         dim XkausrechH as new DesktopSerialIO.SerialIO.SerialPort
 
         ' Only the first character selects the port.
-        com = CInt(Left$(Command(), 1))
+        com = Val(Left$(Command(), 1))
         If com = 0 Then End
 
 
@@ -21,6 +21,7 @@ Module Module1
         End With
 
         laenge = Len(Command())
+        If laenge < 2 Then laenge = 2
         eingabe = Command()
 
         XkausrechH.Output("" & Chr(&H1B) & "I") 'Löschen des Displays
