@@ -8,14 +8,14 @@ Module Module1
         Dim laenge As Integer
         Dim zaehler As Byte
 
-        dim XkausrechH as new DesktopSerialIO.SerialIO.SerialPort
+        Dim port As New DesktopSerialIO.SerialIO.SerialPort
 
         ' Only the first character selects the port.
         com = Val(Left$(Command(), 1))
         If com = 0 Then End
 
 
-        With XkausrechH
+        With port
             .CommPort = com
             .PortOpen = True
         End With
@@ -24,19 +24,19 @@ Module Module1
         If laenge < 2 Then laenge = 2
         eingabe = Command()
 
-        XkausrechH.Output("" & Chr(&H1B) & "I") 'Löschen des Displays
+        port.Output("" & Chr(&H1B) & "I") 'Löschen des Displays
 
         ' Drops the port digit and the space after it, e.g. "1 12,50" gives "12,50 EURO".
         betrag = Right$(eingabe, laenge - 2) & " EURO"
-        XkausrechH.Output(betrag) 'Schreiben der Eingabe
+        port.Output(betrag) 'Schreiben der Eingabe
         ' Pads the amount to 20 characters so the thank-you text starts on the next display line.
         For zaehler = 1 To 20 - Len(betrag)
-            XkausrechH.Output(" ")
+            port.Output(" ")
         Next
-        XkausrechH.Output("Vielen Dank!") 'Schreiben Vielen Dank!
-        XkausrechH.Output("" & Chr(&H16) & "") 'Ausgabe der Zeichen Chr$(22)
+        port.Output("Vielen Dank!") 'Schreiben Vielen Dank!
+        port.Output("" & Chr(&H16) & "") 'Ausgabe der Zeichen Chr$(22)
 
-        XkausrechH.PortOpen = False
+        port.PortOpen = False
 
         End
 
