@@ -24,7 +24,7 @@ Module Module1
         If laenge < 2 Then laenge = 2
         eingabe = Command()
 
-        port.Output("" & Chr(&H1B) & "I") 'Löschen des Displays
+        port.Output(Chr(&H1B) & "I") 'Löschen des Displays
 
         ' Drops the port digit and the space after it, e.g. "1 12,50" gives "12,50 EURO".
         betrag = Right$(eingabe, laenge - 2) & " EURO"
@@ -34,7 +34,7 @@ Module Module1
             port.Output(" ")
         Next
         port.Output("Vielen Dank!") 'Schreiben Vielen Dank!
-        port.Output("" & Chr(&H16) & "") 'Ausgabe der Zeichen Chr$(22)
+        port.Output(Chr(&H16)) 'Ausgabe der Zeichen Chr$(22)
 
         port.PortOpen = False
 
